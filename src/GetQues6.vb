@@ -157,8 +157,8 @@ Public Class GetQues6
 						AX0 = CInt(Divider(0))
 						AX1 = CInt(Divider(1))
 					Else
-						AX0 = 1
-						AX1 = CInt(Square2)
+						AX0 = CInt(Square2)
+						AX1 = 1
 					End If
 				End If
 
@@ -184,8 +184,8 @@ Public Class GetQues6
 						B0_1 = CInt(Divider(0))
 						B1_1 = CInt(Divider(1))
 					Else
-						B0_1 = 1
-						B1_1 = CInt(Square3)
+						B0_1 = CInt(Square3)
+						B1_1 = 1
 					End If
 
 				End If

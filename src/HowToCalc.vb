@@ -10,12 +10,12 @@ Public Class HowToCalc
     ''' </summary>
     Private Advice As New List(Of String)
     Private RightAnswer As New List(Of String)
-    Private Const Blk As String = "ð"
-    Private Const Gry As String = "ñ"
-    Private Const Blu As String = "ò"
-    Private Const Red As String = "ó"
-    Private Const Grn As String = "ô"
-    Private Const Yel As String = "õ"
+    Friend Const Blk As String = "ð"
+    Friend Const Gry As String = "ñ"
+    Friend Const Blu As String = "ò"
+    Friend Const Red As String = "ó"
+    Friend Const Grn As String = "ô"
+    Friend Const Yel As String = "õ"
     Private Const EqAlign As String = "$"
     Private Const EqSp As String = "?"
     Private Stage As Integer
