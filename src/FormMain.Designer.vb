@@ -70,6 +70,7 @@ Partial Class FormMain
         Me.LblQuestion.Size = New System.Drawing.Size(500, 36)
         Me.LblQuestion.TabIndex = 3
         Me.LblQuestion.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.LblQuestion.UseMnemonic = False
         '
         'LblSteps
         '

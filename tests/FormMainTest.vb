@@ -9,6 +9,19 @@ Public Class FormMainTest
         Return Main
     End Function
 
+    'モーダルで開いたウィンドウを、Seeに渡してから閉じるタイマー
+    Private Function CloseModalLater(See As Action(Of Form)) As Timer
+        Dim Closer As New Timer With {.Interval = 100}
+        AddHandler Closer.Tick, Sub()
+                                    For Each Box As Form In Application.OpenForms.OfType(Of Form)().Where(Function(F) F.Modal).ToList()
+                                        See(Box)
+                                        Box.Close()
+                                    Next
+                                End Sub
+        Closer.Start()
+        Return Closer
+    End Function
+
     '答えを入れて答え合わせ
     Private Sub Enter(Main As FormMain, Answer As String)
         Main.TxtAnswer.Text = Answer
@@ -30,13 +43,8 @@ Public Class FormMainTest
         Assert.Equal(Stage, Main.NowStage)
 
         '最後の答え合わせで出る結果のメッセージを閉じる
-        Dim Closer As New Timer With {.Interval = 100}
-        AddHandler Closer.Tick, Sub()
-                                    For Each Box As Form In Application.OpenForms.OfType(Of Form)().Where(Function(F) F.Modal).ToList()
-                                        Box.Close()
-                                    Next
-                                End Sub
-        Closer.Start()
+        Dim Closer As Timer = CloseModalLater(Sub(Box)
+                                              End Sub)
 
         For No As Integer = 1 To 5
             Dim Answers As List(Of String) = New HowToCalc(Main.LblQuestion.Text.Split("　"c)(1)).ResultRightAnswer()
@@ -84,6 +92,23 @@ Public Class FormMainTest
         Enter(Main, LastForm)
         Assert.Equal("", Main.LblMark.Text)
         Assert.EndsWith("=" & LastForm & vbCrLf, Main.LblSteps.Text)
+        Main.Close()
+    End Sub
+
+    <Fact>
+    Public Sub 成績ボタンはメインウィンドウを持ち主にして成績を開く()
+        IO.File.WriteAllText(ResultPath, "2,5,5" & vbLf)
+        Dim Main As FormMain = ShowMain()
+        Dim Owner As Form = Nothing
+        Dim Result2 As String = Nothing
+        Dim Closer As Timer = CloseModalLater(Sub(Box)
+                                                  Owner = Box.Owner
+                                                  Result2 = CType(Box, FormRecord).LblResult2.Text
+                                              End Sub)
+        Main.BtnRecord.PerformClick()
+        Closer.Stop()
+        Assert.Same(Main, Owner)
+        Assert.Equal(" 100 点(5/5)", Result2)
         Main.Close()
     End Sub
 
