@@ -128,8 +128,8 @@ Public Class GetQues6
 				Loop
 				' Square1 is always a fraction.
 				Square1 = ShowList(Number)
-				' Every attempt removes its three entries from ShowList, rejected attempts
-				' included, and they are not put back for later problems.
+				' Every attempt removes its three entries from ShowList. A rejected attempt puts
+				' them back at the end of the loop.
 				ShowList.RemoveAt(Number)
 
 				Dim Divider As String() = Square1.Split("/"c)
@@ -213,6 +213,11 @@ Public Class GetQues6
 				'約分
 				分子の計算結果 \= Divider2
 				分母の計算結果 \= Divider2
+
+				'条件に合わなかった数は戻す
+				If 分子の計算結果 >= 100 OrElse 分母の計算結果 >= 100 Then
+					ShowList.AddRange({Square1, Square2, Square3})
+				End If
 
 			Loop
 

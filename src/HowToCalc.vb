@@ -76,7 +76,7 @@ Public Class HowToCalc
                     ' Implicit conversion from text; text that is not a number throws
                     ' InvalidCastException.
                     Dim FNo1 As Integer = AFirst
-                    S = ASecond.Split("/")
+                    S = ConvertToImproperFraction(ASecond).Split("/")
                     ' FDe2 takes the divisor's numerator and FNo2 its denominator, so the names
                     ' already describe the reciprocal. For example, "4÷9/2" gives FDe2=9 and
                     ' FNo2=2, which prints "4×2/9".
@@ -126,7 +126,7 @@ Public Class HowToCalc
                 ' A whole number n is treated as n/1 and swapped to 1/n. For example, 3/4÷2
                 ' becomes 3/4×1/2, then [3×1]/[4×2], then 3/8.
                 If ASecond.Contains("/") = False Then
-                    S = AFirst.Split("/")
+                    S = ConvertToImproperFraction(AFirst).Split("/")
                     Dim FNu1 As Integer = S(0)
                     Dim FDe1 As Integer = S(1)
                     Dim FNo2 As Integer = ASecond
@@ -378,6 +378,10 @@ Public Class HowToCalc
         FirstFraction = S(0)
         SecondFraction = S(1)
         ThirdFraction = S(2)
+        '整数nはn/1として計算する
+        If Not FirstFraction.Contains("/") Then FirstFraction &= "/1"
+        If Not SecondFraction.Contains("/") Then SecondFraction &= "/1"
+        If Not ThirdFraction.Contains("/") Then ThirdFraction &= "/1"
 
         'calc1号
         S = FirstFraction.Split("/")

@@ -41,8 +41,9 @@ Public Class LabelEx
                 ' gives the themed border instead of a plain rectangle. Width-1 and Height-1 keep
                 ' the edge inside the control.
                 If Me._CustomBorderColor <> Color.FromArgb(171, 173, 179) Then
-                    Dim new_pen As New Pen(Me._CustomBorderColor)
-                    g.DrawRectangle(new_pen, 0, 0, Me.Width - 1, Me.Height - 1)
+                    Using new_pen As New Pen(Me._CustomBorderColor)
+                        g.DrawRectangle(new_pen, 0, 0, Me.Width - 1, Me.Height - 1)
+                    End Using
                 Else
                     '枠線を描画
                     ControlPaint.DrawVisualStyleBorder(g, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
