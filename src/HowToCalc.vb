@@ -77,22 +77,22 @@ Public Class HowToCalc
                     ' InvalidCastException.
                     Dim FNo1 As Integer = AFirst
                     S = ConvertToImproperFraction(ASecond).Split("/")
-                    ' FDe2 takes the divisor's numerator and FNo2 its denominator, so the names
+                    ' FDe2 takes the divisor's numerator and FNu2 its denominator, so the names
                     ' already describe the reciprocal. For example, "4÷9/2" gives FDe2=9 and
-                    ' FNo2=2, which prints "4×2/9".
+                    ' FNu2=2, which prints "4×2/9".
                     Dim FDe2 As Integer = S(0)
-                    Dim FNo2 As Integer = S(1)
+                    Dim FNu2 As Integer = S(1)
 
                     'Divided By Fraction
                     Advice.Add("後ろの分数を逆数にしてかけます。" & vbCr &
                         "4ó÷9/2ð=4ó×2/9")
-                    Formula = FNo1 & "×" & FNo2 & "/" & FDe2
+                    Formula = FNo1 & "×" & FNu2 & "/" & FDe2
                     RightAnswer.Add(Formula)
 
                     'Divide Integer By Numerator Of Fraction
                     Advice.Add("前の整数を後ろの分数の分子にかけます。" & vbCr &
                         "ó4ð×2/9=[ó4ð×2]/[9]")
-                    Formula = "[" & FNo1 & "×" & FNo2 & "]/[" & FDe2 & "]"
+                    Formula = "[" & FNo1 & "×" & FNu2 & "]/[" & FDe2 & "]"
                     RightAnswer.Add(Formula)
                     ' For example, 3÷6/7 gives [3×7]/[6], then GCD(3,6)=3 reduces it to [1×7]/[2].
                     If (GCD(FNo1, FDe2) <> 1) Then
@@ -101,14 +101,14 @@ Public Class HowToCalc
                         Dim FBe As Integer = GCD(FNo1, FDe2)
                         FNo1 = FNo1 \ FBe
                         FDe2 = FDe2 \ FBe
-                        Formula = "[" & FNo1 & "×" & FNo2 & "]/[" & FDe2 & "]"
+                        Formula = "[" & FNo1 & "×" & FNu2 & "]/[" & FDe2 & "]"
                         RightAnswer.Add(Formula)
                     End If
 
                     'Calc Numerator
                     Advice.Add("分子を計算します。" & vbCr &
                         "[ó4×2ð]/[9]=ó8ð/9")
-                    Dim FNu3 As Integer = FNo1 * FNo2
+                    Dim FNu3 As Integer = FNo1 * FNu2
                     Dim FDe3 As Integer = FDe2
                     Formula = FNu3 & "/" & FDe3
                     RightAnswer.Add(Formula)
@@ -316,14 +316,14 @@ Public Class HowToCalc
     ''' </summary>
     Private Sub CalcNowStage6(Formula As String)
         'How to calc 「分数のかけ算またはわり算」
-        Dim FurmulaA As String
-        FurmulaA = Formula
+        Dim FormulaA As String
+        FormulaA = Formula
         ' A "#" is inserted before each operator so that the split keeps the operator at the front
         ' of the second and third parts. For example, "2/3×1/2÷1&3/4" splits into "2/3", "×1/2"
         ' and "÷1&3/4".
-        FurmulaA = FurmulaA.Replace("×", "#×")
-        FurmulaA = FurmulaA.Replace("÷", "#÷")
-        Dim S As String() = FurmulaA.Split("#")
+        FormulaA = FormulaA.Replace("×", "#×")
+        FormulaA = FormulaA.Replace("÷", "#÷")
+        Dim S As String() = FormulaA.Split("#")
         Dim AFirst As String = S(0)
         Dim ASecond As String = S(1)
         Dim AThird As String = S(2)
@@ -339,12 +339,12 @@ Public Class HowToCalc
             If ASecond.Contains("&") = True Then
                 ' Substring(1) drops the leading operator so that only the number is converted.
                 ' The operator is put back in front afterwards.
-                Dim Reciprocal As String = ASecond.Substring(1)
-                ASecond = ASecond.Substring(0, 1) & ConvertToImproperFraction(Reciprocal)
+                Dim MixedFraction As String = ASecond.Substring(1)
+                ASecond = ASecond.Substring(0, 1) & ConvertToImproperFraction(MixedFraction)
             End If
             If AThird.Contains("&") = True Then
-                Dim Reciprocal As String = AThird.Substring(1)
-                AThird = AThird.Substring(0, 1) & ConvertToImproperFraction(Reciprocal)
+                Dim MixedFraction As String = AThird.Substring(1)
+                AThird = AThird.Substring(0, 1) & ConvertToImproperFraction(MixedFraction)
             End If
             Formula = AFirst & ASecond & AThird
             RightAnswer.Add(Formula)
@@ -615,7 +615,7 @@ Public Class HowToCalc
                 Next
         End Select
 
-        Dim DeciFromula As List(Of String) = New List(Of String)
+        Dim DeciFormula As List(Of String) = New List(Of String)
         For Each F As String In DecideList
 
             ' Each order starts again from the original numbers. A later step sees values already
@@ -660,12 +660,12 @@ Public Class HowToCalc
                 End Select
             Next
             Dim DecideFormula As String = "[" & CheckNumeA & "×" & CheckNumeB & "×" & CheckNumeC & "]/[" & CheckDenoA & "×" & CheckDenoB & "×" & CheckDenoC & "]"
-            DeciFromula.Add(DecideFormula)
+            DeciFormula.Add(DecideFormula)
         Next
 
 
         Dim DistinctDeciFormula As New List(Of String)
-        DistinctDeciFormula = DeciFromula.Distinct.ToList
+        DistinctDeciFormula = DeciFormula.Distinct.ToList
         Return DistinctDeciFormula
     End Function
 
