@@ -21,8 +21,7 @@ Public Class HowToCalc
     Private Stage As Integer
 
     Public Sub New(Formula As String)
-        Dim FM As FormMain = FormMain
-        Stage = FM.NowStage
+        Stage = FormMain.NowStage
         Calc(Formula)
     End Sub
 
@@ -304,7 +303,6 @@ Public Class HowToCalc
             Advice.Add("分子が分母の倍数になっているので、整数に" & vbCr &
                         "なります。" & vbCr &
                         "8/2=4")
-            Dim BaseNum As Integer = GCD(FNume, FDeno)
             Formula = FNume \ FDeno
             RightAnswer.Add(Formula)
         End If
@@ -370,10 +368,6 @@ Public Class HowToCalc
             RightAnswer.Add(Formula)
         End If
         ' Only × remains here, so the split yields exactly three terms.
-        S = Formula.Split("×")
-        FirstFraction = S(0)
-        SecondFraction = S(1)
-        ThirdFraction = S(2)
         S = Formula.Split("×")
         FirstFraction = S(0)
         SecondFraction = S(1)
@@ -664,9 +658,7 @@ Public Class HowToCalc
         Next
 
 
-        Dim DistinctDeciFormula As New List(Of String)
-        DistinctDeciFormula = DeciFormula.Distinct.ToList
-        Return DistinctDeciFormula
+        Return DeciFormula.Distinct.ToList
     End Function
 
     ''' <summary>
