@@ -61,56 +61,51 @@ Public Class GetQues2
 					For B1 As Integer = 2 To 9 'Bの分母
 
 
-						Dim A0_1 As Integer = A0
-						Dim A1_1 As Integer = A1
-						Dim B0_1 As Integer = B0
-						Dim B1_1 As Integer = B1
-
 						Dim condition As Boolean
 						'既約分数同士で、分子・分母がそれぞれ異なる
-						condition = GCD(A0_1, A1_1) = 1 AndAlso GCD(B0_1, B1_1) = 1 AndAlso A0_1 <> B0_1 AndAlso A1_1 <> B1_1
+						condition = GCD(A0, A1) = 1 AndAlso GCD(B0, B1) = 1 AndAlso A0 <> B0 AndAlso A1 <> B1
 
 						'分子同士で約分
-						Dim Pattern1 As Boolean = GCD(A0_1, B0_1) <> 1 AndAlso GCD(A1_1, B1_1) = 1
+						Dim Pattern1 As Boolean = GCD(A0, B0) <> 1 AndAlso GCD(A1, B1) = 1
 
 						'分母同士で約分
-						Dim Pattern2 As Boolean = GCD(A1_1, B1_1) <> 1 AndAlso GCD(A0_1, B0_1) = 1
+						Dim Pattern2 As Boolean = GCD(A1, B1) <> 1 AndAlso GCD(A0, B0) = 1
 
 						'分子同士・分母同士で約分
-						Dim Pattern3 As Boolean = GCD(A0_1, B0_1) <> 1 AndAlso GCD(A1_1, B1_1) <> 1
+						Dim Pattern3 As Boolean = GCD(A0, B0) <> 1 AndAlso GCD(A1, B1) <> 1
 
 						'分子が同じで分母同士で約分
-						Dim Pattern4 As Boolean = A0_1 = B0_1 AndAlso GCD(A1_1, B1_1) <> 1
+						Dim Pattern4 As Boolean = A0 = B0 AndAlso GCD(A1, B1) <> 1
 
 						' Pattern1, Pattern2 and Pattern3 exclude each other, so a pair lands in
 						' at most one of Q1 to Q3. For example, 2/3÷4/5 goes to Q1.
 						If condition = True AndAlso Pattern1 Then
 
-							Q1.Add(A0_1 & "/" & A1_1 & "÷" & B0_1 & "/" & B1_1)
+							Q1.Add(A0 & "/" & A1 & "÷" & B0 & "/" & B1)
 
 						End If
 
 						If condition = True AndAlso Pattern2 Then
 
-							Q2.Add(A0_1 & "/" & A1_1 & "÷" & B0_1 & "/" & B1_1)
+							Q2.Add(A0 & "/" & A1 & "÷" & B0 & "/" & B1)
 
 						End If
 
 						If condition = True AndAlso Pattern3 Then
 
-							Q3.Add(A0_1 & "/" & A1_1 & "÷" & B0_1 & "/" & B1_1)
+							Q3.Add(A0 & "/" & A1 & "÷" & B0 & "/" & B1)
 
 						End If
 
 						'既約分数同士で、分母が異なる
-						condition = GCD(A0_1, A1_1) = 1 AndAlso GCD(B0_1, B1_1) = 1 AndAlso A1_1 <> B1_1
+						condition = GCD(A0, A1) = 1 AndAlso GCD(B0, B1) = 1 AndAlso A1 <> B1
 
 						' The first condition requires different numerators, which Pattern4 can
 						' never meet, so condition is rebuilt without that test before Q4. For
 						' example, 3/4÷3/8 passes.
 						If condition = True AndAlso Pattern4 Then
 
-							Q4.Add(A0_1 & "/" & A1_1 & "÷" & B0_1 & "/" & B1_1)
+							Q4.Add(A0 & "/" & A1 & "÷" & B0 & "/" & B1)
 
 						End If
 
