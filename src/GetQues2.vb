@@ -123,7 +123,7 @@ Public Class GetQues2
 				Dim c1 As Integer = j
 				' A denominator is drawn for each pair, so which pairs pass changes from run to
 				' run.
-				Dim d1 As Integer = Deca(rnd.Next(0, 3))
+				Dim d1 As Integer = Deca(rnd.Next(0, Deca.Length))
 
 				Dim condition As Boolean
 				' GCD(c0, 100) = 1 keeps c0/100 already reduced, which leaves only 3, 7 and 9. For
