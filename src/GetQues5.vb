@@ -73,12 +73,12 @@ Public Class GetQues5
 						' A0 > A1, GCD 1 and A1 ≥ 2 mean A0 is never a multiple of A1, so the
 						' remainder is at least 1.
 						If Condition = True Then
-							Dim QuotionA As Integer = A0_1 \ A1_1
-							Dim RamainderA As Integer = A0_1 Mod A1_1
+							Dim QuotientA As Integer = A0_1 \ A1_1
+							Dim RemainderA As Integer = A0_1 Mod A1_1
 
 							' "&" separates the whole part from the fraction, so 7/3 is written
 							' 2&1/3.
-							Q1.Add(QuotionA & "&" & RamainderA & "/" & A1_1 & "÷" & B0_1 & "/" & B1_1)
+							Q1.Add(QuotientA & "&" & RemainderA & "/" & A1_1 & "÷" & B0_1 & "/" & B1_1)
 
 						End If
 
@@ -96,10 +96,10 @@ Public Class GetQues5
 						' numerators and the two denominators. Only this list also requires
 						' different denominators. For example, 3/2÷3/4.
 						If Condition = True Then
-							Dim QuotionA As Integer = A0_1 \ A1_1
-							Dim RamainderA As Integer = A0_1 Mod A1_1
+							Dim QuotientA As Integer = A0_1 \ A1_1
+							Dim RemainderA As Integer = A0_1 Mod A1_1
 
-							Q2.Add(QuotionA & "&" & RamainderA & "/" & A1_1 & "÷" & B0_1 & "/" & B1_1)
+							Q2.Add(QuotientA & "&" & RemainderA & "/" & A1_1 & "÷" & B0_1 & "/" & B1_1)
 
 						End If
 
@@ -115,10 +115,10 @@ Public Class GetQues5
 						' Here the divisor is the improper one. For example, 1/2÷5/3 appears as
 						' 1/2÷1&2/3.
 						If Condition = True Then
-							Dim QuotionB As Integer = B0_1 \ B1_1
-							Dim RamainderB As Integer = B0_1 Mod B1_1
+							Dim QuotientB As Integer = B0_1 \ B1_1
+							Dim RemainderB As Integer = B0_1 Mod B1_1
 
-							Q3.Add(A0_1 & "/" & A1_1 & "÷" & QuotionB & "&" & RamainderB & "/" & B1_1)
+							Q3.Add(A0_1 & "/" & A1_1 & "÷" & QuotientB & "&" & RemainderB & "/" & B1_1)
 
 						End If
 
@@ -134,10 +134,10 @@ Public Class GetQues5
 						' For example, 1/2÷5/4 appears as 1/2÷1&1/4, and the 2 and 4 cancel.
 						If Condition = True Then
 
-							Dim QuotionB As Integer = B0_1 \ B1_1
-							Dim RamainderB As Integer = B0_1 Mod B1_1
+							Dim QuotientB As Integer = B0_1 \ B1_1
+							Dim RemainderB As Integer = B0_1 Mod B1_1
 
-							Q4.Add(A0_1 & "/" & A1_1 & "÷" & QuotionB & "&" & RamainderB & "/" & B1_1)
+							Q4.Add(A0_1 & "/" & A1_1 & "÷" & QuotientB & "&" & RemainderB & "/" & B1_1)
 
 						End If
 
@@ -152,12 +152,12 @@ Public Class GetQues5
 
 						' For example, 7/3÷5/2 appears as 2&1/3÷2&1/2.
 						If Condition = True Then
-							Dim QuotionA As Integer = A0_1 \ A1_1
-							Dim RamainderA As Integer = A0_1 Mod A1_1
-							Dim QuotionB As Integer = B0_1 \ B1_1
-							Dim RamainderB As Integer = B0_1 Mod B1_1
+							Dim QuotientA As Integer = A0_1 \ A1_1
+							Dim RemainderA As Integer = A0_1 Mod A1_1
+							Dim QuotientB As Integer = B0_1 \ B1_1
+							Dim RemainderB As Integer = B0_1 Mod B1_1
 
-							Q5.Add(QuotionA & "&" & RamainderA & "/" & A1_1 & "÷" & QuotionB & "&" & RamainderB & "/" & B1_1)
+							Q5.Add(QuotientA & "&" & RemainderA & "/" & A1_1 & "÷" & QuotientB & "&" & RemainderB & "/" & B1_1)
 
 						End If
 
@@ -172,12 +172,12 @@ Public Class GetQues5
 
 						' For example, 9/4÷3/2 appears as 2&1/4÷1&1/2, and the 9 and 3 cancel.
 						If Condition = True Then
-							Dim QuotionA As Integer = A0_1 \ A1_1
-							Dim RamainderA As Integer = A0_1 Mod A1_1
-							Dim QuotionB As Integer = B0_1 \ B1_1
-							Dim RamainderB As Integer = B0_1 Mod B1_1
+							Dim QuotientA As Integer = A0_1 \ A1_1
+							Dim RemainderA As Integer = A0_1 Mod A1_1
+							Dim QuotientB As Integer = B0_1 \ B1_1
+							Dim RemainderB As Integer = B0_1 Mod B1_1
 
-							Q6.Add(QuotionA & "&" & RamainderA & "/" & A1_1 & "÷" & QuotionB & "&" & RamainderB & "/" & B1_1)
+							Q6.Add(QuotientA & "&" & RemainderA & "/" & A1_1 & "÷" & QuotientB & "&" & RemainderB & "/" & B1_1)
 
 						End If
 
