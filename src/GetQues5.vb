@@ -59,8 +59,6 @@ Public Class GetQues5
 						Dim A1_1 As Integer = j
 						Dim B0_1 As Integer = x
 						Dim B1_1 As Integer = y
-						Dim A1 As Integer = A0_1 * B1_1 \ GCD(A0_1 * B1_1, (A1_1 * B0_1))
-						Dim A2 As Integer = A1_1 * B0_1 \ GCD(A0_1 * B1_1, (A1_1 * B0_1))
 
 						'約分なし(わられる数を帯分数に分解)
 						Dim Condition As Boolean =
