@@ -221,11 +221,8 @@ Public Class GetQues6
 
 			Loop
 
-			'1マス,2マス目,3マス目の規則
-			Dim SquarePattan As String = Square1 & Sign1 & Square2 & Sign2 & Square3
-
-			'問題の作成終了
-			Question.Add(SquarePattan)
+			'1マス,2マス目,3マス目の規則で問題の作成終了
+			Question.Add(Square1 & Sign1 & Square2 & Sign2 & Square3)
 
 		Next
 
