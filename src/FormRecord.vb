@@ -59,10 +59,10 @@ Public Class FormRecord
         For Each item As String In lines
 
             ' Each line is "type,correct,questions". Non-numeric counts make CInt throw.
-            Dim dates As String() = item.Split(","c)
-            name.Add(dates(0))
-            cor.Add(CInt(dates(1)))
-            ques.Add(CInt(dates(2)))
+            Dim data As String() = item.Split(","c)
+            name.Add(data(0))
+            cor.Add(CInt(data(1)))
+            ques.Add(CInt(data(2)))
         Next
 
         ' After each merge the scan restarts, because RemoveAt shifts later items and the For
