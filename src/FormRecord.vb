@@ -124,8 +124,7 @@ Public Class FormRecord
         Dim x As Integer = CPBar1.Location.X + CPBar1.Width \ 2
         Dim y As Integer = CPBar1.Location.Y - 5
 
-        Dim x_ As Integer = x
         Dim y_ As Integer = CPBar6.Location.Y + CPBar6.Height + 5
-        e.Graphics.DrawLine(Pens.DarkGray, x, y, x_, y_)
+        e.Graphics.DrawLine(Pens.DarkGray, x, y, x, y_)
     End Sub
 End Class
