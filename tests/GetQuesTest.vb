@@ -3,8 +3,8 @@ Public Class GetQuesTest
     '問題はランダムなので何回か作って確かめる
     Private Const Times As Integer = 10
 
-    Private Function G(A As Integer, B As Integer) As Integer
-        Return If(B = 0, A, G(B, A Mod B))
+    Private Function GCD(A As Integer, B As Integer) As Integer
+        Return If(B = 0, A, GCD(B, A Mod B))
     End Function
 
     '"a/b" を {a, b} に、"w&n/d" を仮分数の {n + w×d, d} に、整数 n を {n, 1} にする
@@ -33,7 +33,7 @@ Public Class GetQuesTest
             For Each Q As String In Question
                 Assert.Matches("^[1-9]/[2-9]÷[1-9]/[2-9]$", Q)
                 Dim T As Integer() = Terms(Q)
-                Assert.True(G(T(0), T(1)) = 1 AndAlso G(T(2), T(3)) = 1 AndAlso G(T(0), T(2)) = 1 AndAlso G(T(1), T(3)) = 1, Q)
+                Assert.True(GCD(T(0), T(1)) = 1 AndAlso GCD(T(2), T(3)) = 1 AndAlso GCD(T(0), T(2)) = 1 AndAlso GCD(T(1), T(3)) = 1, Q)
             Next
         Next
     End Sub
@@ -43,10 +43,10 @@ Public Class GetQuesTest
         For i As Integer = 1 To Times
             Dim Question As List(Of String) = New GetQues2().ResultQuestion()
             Dim T As Integer()() = Question.Select(Function(Q) Terms(Q)).ToArray()
-            Assert.True(G(T(0)(0), T(0)(2)) <> 1 AndAlso G(T(0)(1), T(0)(3)) = 1, Question(0))
-            Assert.True(G(T(1)(0), T(1)(2)) = 1 AndAlso G(T(1)(1), T(1)(3)) <> 1, Question(1))
-            Assert.True(G(T(2)(0), T(2)(2)) <> 1 AndAlso G(T(2)(1), T(2)(3)) <> 1, Question(2))
-            Assert.True(T(3)(0) = T(3)(2) AndAlso G(T(3)(1), T(3)(3)) <> 1, Question(3))
+            Assert.True(GCD(T(0)(0), T(0)(2)) <> 1 AndAlso GCD(T(0)(1), T(0)(3)) = 1, Question(0))
+            Assert.True(GCD(T(1)(0), T(1)(2)) = 1 AndAlso GCD(T(1)(1), T(1)(3)) <> 1, Question(1))
+            Assert.True(GCD(T(2)(0), T(2)(2)) <> 1 AndAlso GCD(T(2)(1), T(2)(3)) <> 1, Question(2))
+            Assert.True(T(3)(0) = T(3)(2) AndAlso GCD(T(3)(1), T(3)(3)) <> 1, Question(3))
             Assert.Contains("/100", Question(4))
         Next
     End Sub
@@ -58,8 +58,8 @@ Public Class GetQuesTest
             For n As Integer = 0 To 4
                 Assert.Matches("^[2-9]÷[2-9]/[2-9]$", Question(n))
                 Dim T As Integer() = Terms(Question(n))
-                Assert.Equal(1, G(T(2), T(3)))
-                Assert.True((G(T(0), T(2)) = 1) = (n < 3), Question(n))
+                Assert.Equal(1, GCD(T(2), T(3)))
+                Assert.True((GCD(T(0), T(2)) = 1) = (n < 3), Question(n))
             Next
         Next
     End Sub
@@ -71,8 +71,8 @@ Public Class GetQuesTest
             For n As Integer = 0 To 4
                 Assert.Matches("^[1-9]/[2-9]÷[2-9]$", Question(n))
                 Dim T As Integer() = Terms(Question(n))
-                Assert.Equal(1, G(T(0), T(1)))
-                Assert.True((G(T(0), T(2)) = 1) = (n < 3), Question(n))
+                Assert.Equal(1, GCD(T(0), T(1)))
+                Assert.True((GCD(T(0), T(2)) = 1) = (n < 3), Question(n))
             Next
         Next
     End Sub
@@ -87,7 +87,7 @@ Public Class GetQuesTest
                 Assert.Equal(n >= 2, S(1).Contains("&"))
                 '約分なしは1問目と3問目
                 Dim T As Integer() = Terms(Question(n))
-                Dim NoCancel As Boolean = G(T(0), T(2)) = 1 AndAlso G(T(1), T(3)) = 1
+                Dim NoCancel As Boolean = GCD(T(0), T(2)) = 1 AndAlso GCD(T(1), T(3)) = 1
                 If n < 4 Then Assert.True(NoCancel = (n = 0 OrElse n = 2), Question(n))
             Next
         Next
@@ -116,7 +116,7 @@ Public Class GetQuesTest
                         Num *= F(1) : Den *= F(0)
                     End If
                 Next
-                Dim Div As Integer = G(Num, Den)
+                Dim Div As Integer = GCD(Num, Den)
                 Assert.True(Num \ Div < 100 AndAlso Den \ Div < 100, Q)
             Next
         Next
